@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On 
 Imports JaldaVex
-Imports JaldaVex.scml
+Imports JaldaVex.LabelPrinter
 
 'This sample project is designed to show how to print labels using Data Arrays.
 
@@ -60,12 +60,12 @@ Public Class frmClient
     Private Sub btnDataTable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDataTable.Click
         ' Each click creates a fresh instance, so fonts and alignments added in one handler never
         ' carry into another. End With does not dispose it, hence the explicit Dispose call.
-        With New JaldaVex.scml
+        With New JaldaVex.LabelPrinter
             .UseData(dTable)
             ' StartupPath has no trailing separator, so one is added here.
             .PreviewIconPath = Application.StartupPath.ToString & "\scml3.ico"
             .PreviewText = "Your caption text"
-            .ZoomStartUp = scml.clsEnumZoom.Zoom100
+            .ZoomStartUp = LabelPrinter.clsEnumZoom._100percent
             .ShowPrintDialog = True
             .ShowPreviewGrid = True
 
@@ -80,7 +80,7 @@ Public Class frmClient
 
             .PrintGrid = False
 
-            .LabelCode = scml.enumLabelCodes.AveryLabels_5160_30binsPerSheet
+            .LabelCode = LabelPrinter.enumLabelCodes.c5160
 
             .PrintLabels(True)
             .Dispose()
@@ -88,7 +88,7 @@ Public Class frmClient
     End Sub
 
     Private Sub btnArrays_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArrays.Click
-        With New JaldaVex.scml
+        With New JaldaVex.LabelPrinter
             .PreviewBackColor = Color.DarkCyan
             .PageCounterBackColor = Color.LightGreen
             .PreviewIconPath = Application.StartupPath.ToString & "\scml3.ico"
@@ -111,12 +111,12 @@ Public Class frmClient
 
 
             'Zoom actually works with the preview image
-            .ZoomStartUp = scml.clsEnumZoom.Zoom12pt5
+            .ZoomStartUp = LabelPrinter.clsEnumZoom._12pt5percent
 
             'show the grid...
             .PrintGrid = True
 
-            .LabelCode = scml.enumLabelCodes.AveryLabels_5160_30binsPerSheet
+            .LabelCode = LabelPrinter.enumLabelCodes.c5160
 
             '.UseData provides the data that the class will use...
             .UseData(FullName, NoStreet, City, PostalCode)
@@ -135,7 +135,7 @@ Public Class frmClient
     ''' With 2 labels per row and 4 per column, the custom layout holds 8 labels on each sheet.
     ''' </summary>
     Private Sub btnCustomLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCustomLabel.Click
-        With New JaldaVex.scml
+        With New JaldaVex.LabelPrinter
             .PreviewBackColor = Color.DarkCyan
             .PageCounterBackColor = Color.LightGreen
             .PreviewIconPath = Application.StartupPath.ToString & "\scml3.ico"
@@ -165,7 +165,7 @@ Public Class frmClient
             .AddLineAlignment(StringAlignment.Center)
 
             'Zoom actually works with the preview image
-            .ZoomStartUp = scml.clsEnumZoom.Zoom75
+            .ZoomStartUp = LabelPrinter.clsEnumZoom._75percent
 
             'show the grid...
             .PrintGrid = True
@@ -196,7 +196,7 @@ Public Class frmClient
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        With New JaldaVex.scml
+        With New JaldaVex.LabelPrinter
 
             'Here you can adjust the position of the printing elements, if you need to.
             .AdjustStringPositionTop = 0.05
@@ -212,7 +212,7 @@ Public Class frmClient
             'show the grid...
             .PrintGrid = True
 
-            .LabelCode = scml.enumLabelCodes.AveryLabels_5160_30binsPerSheet
+            .LabelCode = LabelPrinter.enumLabelCodes.c5160
 
             '.UseData provides the data that the class will use...
             .UseData(FullName, NoStreet, City, PostalCode)
@@ -229,7 +229,7 @@ Public Class frmClient
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-        With New JaldaVex.scml
+        With New JaldaVex.LabelPrinter
 
             'Here you can adjust the position of the printing elements, if you need to.
             .AdjustStringPositionTop = 0.05
@@ -247,7 +247,7 @@ Public Class frmClient
 
             ' This is the same setup as Button4_Click except for the Dymo label code and the
             ' missing print dialog.
-            .LabelCode = scml.enumLabelCodes.DymoAddressLabel
+            .LabelCode = LabelPrinter.enumLabelCodes.cDymo_Address_Label
 
             '.UseData provides the data that the class will use...
             .UseData(FullName, NoStreet, City, PostalCode)

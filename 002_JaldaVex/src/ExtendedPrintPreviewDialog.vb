@@ -201,34 +201,28 @@ Friend Class ExtendedPrintPreviewDialog
            End With
 
        End Sub
-       ' Don't ask me how this works, it just does - it's because the pageCounter and closeButton are private
-       ' fields in System.Windows.Forms.PrintPreviewDialog, and there is no public way to get the underlying 
-       ' controls...
+       ' PrintPreviewDialog keeps its preview control, zoom menu and page counter in private fields,
+       ' and the page label and close button inside its toolbar, its first control; there is no
+       ' public way to get them.
        Private Function GetNumUpDown() As NumericUpDown
-           ' GetField returns Nothing when PrintPreviewDialog has no private instance field with
-           ' this exact name. CType then yields Nothing, and the first member access in the
-           ' constructor throws. The four helpers below follow the same rule.
-           Dim field As FieldInfo = GetType(System.Windows.Forms.PrintPreviewDialog).GetField("pageCounter", BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.GetField)
+           Dim field As FieldInfo = GetType(System.Windows.Forms.PrintPreviewDialog).GetField("pageUpDown", BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.GetField)
            Return CType(field.GetValue(Me), NumericUpDown)
        End Function
        Private Function GetCloseButton() As Button
-           Dim field As FieldInfo = GetType(System.Windows.Forms.PrintPreviewDialog).GetField("closeButton", BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.GetField)
-           Return CType(field.GetValue(Me), Button)
+           Return CType(GetToolBar().Controls(2), Button)
        End Function
        Private Function GetPageNumberLabelPAGEword() As Label
-           Dim fieldLBLword As FieldInfo = GetType(System.Windows.Forms.PrintPreviewDialog).GetField("pageLabel", BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.GetField)
-           Return CType(fieldLBLword.GetValue(Me), Label)
+           Return CType(GetToolBar().Controls(0), Label)
        End Function
        Private Function GetToolBar() As ToolBar
-           Dim field As FieldInfo = GetType(System.Windows.Forms.PrintPreviewDialog).GetField("toolBar1", BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.GetField)
-           Return CType(field.GetValue(Me), ToolBar)
+           Return CType(Me.Controls(0), ToolBar)
        End Function
        Private Function GetPreviewControl() As PrintPreviewControl
-           Dim field As FieldInfo = GetType(System.Windows.Forms.PrintPreviewDialog).GetField("previewControl", BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.GetField)
+           Dim field As FieldInfo = GetType(System.Windows.Forms.PrintPreviewDialog).GetField("print_preview", BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.GetField)
            Return CType(field.GetValue(Me), PrintPreviewControl)
        End Function
        Private Function GetContextMenu() As ContextMenu
-           Dim field As FieldInfo = GetType(System.Windows.Forms.PrintPreviewDialog).GetField("menu", BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.GetField)
+           Dim field As FieldInfo = GetType(System.Windows.Forms.PrintPreviewDialog).GetField("mag_menu", BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.GetField)
            Return CType(field.GetValue(Me), ContextMenu)
        End Function
 
@@ -326,6 +320,10 @@ Friend Class ExtendedPrintPreviewDialog
                    uncheckOtherDropDownMenus(8)
                    prvCtl.AutoZoom = False
                    prvCtl.Zoom = 0.1
+
+               Case LabelPrinter.clsEnumZoom._12pt5percent
+                   prvCtl.AutoZoom = False
+                   prvCtl.Zoom = 0.125
 
            End Select
 
@@ -447,7 +445,7 @@ Friend Class ExtendedPrintPreviewDialog
            SubMenuSixPages.Checked = True
        End Sub
        Private Sub ExtendedPrintPreviewDialog_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-           btnClose.Location = centerCtl(Me, btnClose, True, False)
+           btnClose.Location = classeTampon.centerCtl(Me, btnClose, True, False)
            Dim tbHeight As Integer = toolB.Height
            ' A form width of 800 gives Left 704. Top is fixed at 18 pixels.
            numUpDown.Left = Me.Width - CInt(1.5 * numUpDown.Width)

@@ -203,6 +203,7 @@ Public Class LabelPrinter
         cWorkSaver_8
         cWorkSaver_Inserts_1_3_Cut
         cWorkSaver_Inserts_1_5_Cut
+        cDymo_Address_Label
     End Enum
 
     ''' <summary>
@@ -218,6 +219,7 @@ Public Class LabelPrinter
         _50percent = 50
         _25percent = 25
         _10percent = 10
+        _12pt5percent = 12
     End Enum
 
     ''' <summary>
@@ -1713,6 +1715,11 @@ Public Class LabelPrinter
 
             Case enumLabelCodes.cWorkSaver_Inserts_1_5_Cut
                 TopMargin = 1 : SideMargin = 0.25 : VertPitch = 0.5 : HorPitch = 2 : LHeight = 0.5 : LWidth = 2 : NumberAcross = 2 : NumberDown = VERTRES
+                mReturn = True
+
+            ' Dymo address label, 1-1/8 inches x 3-1/2 inches, fed one label per page
+            Case enumLabelCodes.cDymo_Address_Label
+                TopMargin = 0 : SideMargin = 0 : VertPitch = 1.13 : HorPitch = 0 : LHeight = 1.13 : LWidth = 3.5 : NumberAcross = 1 : NumberDown = 1
                 mReturn = True
 
         End Select
