@@ -714,6 +714,14 @@ Public Class LabelPrinter
         ' spilling into the next label.
         strFormat.Trimming = StringTrimming.EllipsisCharacter
         strFormat.Alignment = align
+        ' A printed box is given in points, 0.72 of a hundredth of an inch: libgdiplus places printed
+        ' text in points whatever the page unit, and in points lines and text agree on every host.
+        Dim toUnit As Single = 1
+        Dim pageUnit As GraphicsUnit = e.Graphics.PageUnit
+        If printMode = ePrintMode.modePrinter Then
+            e.Graphics.PageUnit = GraphicsUnit.Point
+            toUnit = 0.72
+        End If
         ' StrSize is a field used both as the layout area passed in and as the result, so its
         ' value carries over from the previous call.
         StrSize = e.Graphics.MeasureString(str, ArgFONT, StrSize, strFormat)
@@ -722,11 +730,12 @@ Public Class LabelPrinter
         ' 246. LargeurPitch is set only by DisplayGRID, so it holds the value from the last grid
         ' draw, or 0 if no grid has been drawn on this instance.
         textWidth = CSng((LWidth - AdjustStringPositionLeft - LargeurPitch) * 100)
-        rectF.X = x
-        rectF.Y = y
+        rectF.X = x * toUnit
+        rectF.Y = y * toUnit
         rectF.Height = StrSize.Height
-        rectF.Width = textWidth
+        rectF.Width = textWidth * toUnit
         e.Graphics.DrawString(str, ArgFONT, New SolidBrush(coul), rectF, strFormat)
+        e.Graphics.PageUnit = pageUnit
     End Sub
 
     ''' <summary>
