@@ -718,7 +718,7 @@ Public Class LabelPrinter
         ' text in points whatever the page unit, and in points lines and text agree on every host.
         Dim toUnit As Single = 1
         Dim pageUnit As GraphicsUnit = e.Graphics.PageUnit
-        If printMode = ePrintMode.modePrinter Then
+        If Not melretraPrintDocument.PrintController.IsPreview Then
             e.Graphics.PageUnit = GraphicsUnit.Point
             toUnit = 0.72
         End If
