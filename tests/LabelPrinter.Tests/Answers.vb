@@ -21,10 +21,9 @@ Friend Class ModalAnswers
     End Sub
 
     Private Sub ticker_Tick(sender As Object, e As EventArgs) Handles ticker.Tick
-        Dim shown As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso f.Modal).ToList()
-        answered.RemoveAll(Function(f) Not shown.Contains(f))
-        For Each window As Form In shown.Except(answered).ToList()
+        For Each window As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso f.Modal).Except(answered).ToList()
             answered.Add(window)
+            AddHandler window.VisibleChanged, Sub() answered.Remove(window)
             Dim message As FieldInfo = window.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Seen.Add(If(message Is Nothing, window.GetType().Name, CStr(message.GetValue(window))))
             If Seen.Count <= answers.Length Then
@@ -43,8 +42,9 @@ Friend Class ModalAnswers
     ''' <summary>Picks the page range in a print dialog and presses OK.</summary>
     Friend Shared Function ChoosePages(first As Integer, last As Integer) As Action(Of Form)
         Return Sub(window)
-                   Controls(Of RadioButton)(window).First(Function(r) r.Text.Contains("Pages")).Checked = True
-                   Dim range As List(Of TextBox) = Controls(Of TextBox)(window).OrderBy(Function(t) t.Left).ToList()
+                   Dim pages As RadioButton = Controls(Of RadioButton)(window).First(Function(r) r.Text.Replace("&", "") = "Pages")
+                   pages.Checked = True
+                   Dim range As List(Of TextBox) = Controls(Of TextBox)(pages.Parent).OrderBy(Function(t) t.Left).ToList()
                    range(0).Text = CStr(first)
                    range(1).Text = CStr(last)
                    Controls(Of Button)(window).First(Function(b) b.Text = "OK").PerformClick()
