@@ -101,6 +101,24 @@ Public Class PreviewTests
     End Sub
 
     <Fact>
+    Public Sub TheCustomLabelPreviewsPrintButtonPrintsEveryPage()
+        Dim before As String() = PdfFiles()
+        Using window As prjClient.frmClient = OpenSample(), answers As New ModalAnswers()
+            window.btnCustomLabel.PerformClick()
+            Try
+                Assert.Equal(0.75, PreviewControl(OpenPreview()).Zoom)
+                ClickToolBarButton(Bar(OpenPreview()), 0)
+            Finally
+                ClosePreviews()
+            End Try
+        End Using
+        Dim pages As String() = PrintedPages(before)
+        Assert.Equal(9, pages.Length)
+        Assert.StartsWith("FirstName1 LastName1", pages(0).Trim())
+        Assert.Contains("PostalCode70", pages(8))
+    End Sub
+
+    <Fact>
     Public Sub ThePrinterDialogButtonPrintsTheChosenRange()
         Dim printer As LabelPrinter = ArrayPrinter(70)
         printer.ShowPrintDialog = True
