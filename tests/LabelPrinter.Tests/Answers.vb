@@ -123,7 +123,11 @@ Friend Module Sample
         Do
             Dim made As String = PdfFiles().Except(before).FirstOrDefault()
             If made IsNot Nothing Then
-                Threading.Thread.Sleep(2000)
+                Dim size As Long = -1
+                While size <> New IO.FileInfo(made).Length
+                    size = New IO.FileInfo(made).Length
+                    Threading.Thread.Sleep(1000)
+                End While
                 Dim reader As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & made & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                 Dim text As String = reader.StandardOutput.ReadToEnd()
                 reader.WaitForExit()
