@@ -715,7 +715,8 @@ Public Class LabelPrinter
         strFormat.Trimming = StringTrimming.EllipsisCharacter
         strFormat.Alignment = align
         ' A printed box is given in points, 0.72 of a hundredth of an inch: libgdiplus places printed
-        ' text in points whatever the page unit, and in points lines and text agree on every host.
+        ' text in points whatever the page unit, and in points the text lands where the grid's
+        ' hundredths of an inch put it on every host.
         Dim toUnit As Single = 1
         Dim pageUnit As GraphicsUnit = e.Graphics.PageUnit
         If Not melretraPrintDocument.PrintController.IsPreview Then
