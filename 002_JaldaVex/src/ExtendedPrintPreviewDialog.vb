@@ -394,7 +394,7 @@ Friend Class ExtendedPrintPreviewDialog
                    PrinterDialog.AllowSomePages = True
                    PrinterDialog.PrinterSettings.FromPage = 1
                    PrinterDialog.PrinterSettings.ToPage = Me.classeTampon.cPage.GetUpperBound(0)
-                   PrinterDialog.PrinterSettings.PrintRange = Printing.PrintRange.Selection
+                   PrinterDialog.PrinterSettings.PrintRange = Printing.PrintRange.SomePages
                    Dim resMYDLG As DialogResult = PrinterDialog.ShowDialog()
                    ' FromPage and ToPage are copied into classeTampon whichever button closes the
                    ' dialog; only OK switches to printer mode and prints.
@@ -492,6 +492,8 @@ Friend Class ExtendedPrintPreviewDialog
            ' gives 75.
            tmpLeft = CInt(Me.SideMargin * 100)
            tmpTop = CInt(Me.TopMargin * 100)
+           marginRight = tmpLeft
+           marginBottom = tmpTop
            defaultMargins = New Margins(tmpLeft, tmpTop, tmpLeft, tmpTop)
            Me.Document.DefaultPageSettings.Margins = defaultMargins
            'Set the margins

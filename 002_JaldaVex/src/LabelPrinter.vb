@@ -462,9 +462,11 @@ Public Class LabelPrinter
         End Select
         '##########################################
         mapDocument()
+        ' mapDocument has already said why when it stopped before building any page.
+        If cPage Is Nothing Then Return
 
-        ' The preview form is created on every call and handed this instance, even when printing
-        ' goes straight to the printer.
+        ' The preview form is created on every call and handed this instance; printing straight to
+        ' the printer disposes it unshown.
         Dim extendedPreview As New ExtendedPrintPreviewDialog
         extendedPreview.utiliseUC(Me)
 
@@ -504,6 +506,7 @@ Public Class LabelPrinter
         End If
 
         If WithPreview = False Then
+            extendedPreview.Dispose()
 
             If ShowPrintDialog = True Then
                 ' dialog box is shown and user clicked OK, so print it out
@@ -518,7 +521,7 @@ Public Class LabelPrinter
                 ' cPage's upper bound equals TotalPages because mapDocument dimensions it
                 ' 0..TotalPages, so the dialog offers pages 1 through the last page.
                 dlg.PrinterSettings.ToPage = cPage.GetUpperBound(0)
-                dlg.PrinterSettings.PrintRange = PrintRange.Selection
+                dlg.PrinterSettings.PrintRange = PrintRange.SomePages
 
                 Dim result As DialogResult = dlg.ShowDialog
 
@@ -534,7 +537,6 @@ Public Class LabelPrinter
                     ' page 3 is printed first.
                     CurrentPage = varPrintFrom - 1
                     dlg.Document.Print()
-                    dlg.ShowDialog()
                 End If
             End If
 
@@ -637,11 +639,7 @@ Public Class LabelPrinter
                         e.HasMorePages = True
                         sMessage = " Current Page To"
                     Case varPrintTo
-                        If m_ShowPreviewGrid = True Then
-                            If printMode = ePrintMode.modePrinter Then
-                                If PrintGrid = True Then DisplayGRID(CurrentPage, e)
-                            End If
-                        End If
+                        If PrintGrid = True Then DisplayGRID(CurrentPage, e)
                         DisplayPAGE(CurrentPage, e)
                         e.HasMorePages = False
                         CurrentPage = 0
@@ -697,6 +695,7 @@ Public Class LabelPrinter
                     ' mapDocument.
                     stringalign = CType(LineAlignmentArray(iLine), StringAlignment)
                     pText(sText, posLeft, posTop, tmpFont, e, Color.Black, stringalign)
+                    tmpFont.Dispose()
                 Next
             Next
         Next
@@ -735,7 +734,10 @@ Public Class LabelPrinter
         rectF.Y = y * toUnit
         rectF.Height = StrSize.Height
         rectF.Width = textWidth * toUnit
-        e.Graphics.DrawString(str, ArgFONT, New SolidBrush(coul), rectF, strFormat)
+        Dim myBrush As New SolidBrush(coul)
+        e.Graphics.DrawString(str, ArgFONT, myBrush, rectF, strFormat)
+        myBrush.Dispose()
+        strFormat.Dispose()
         e.Graphics.PageUnit = pageUnit
     End Sub
 
@@ -822,7 +824,7 @@ Public Class LabelPrinter
                     posX2 = posX + LargeurPitch * tmpFacteur
                     pLine(posX2, GridRect.cTop, posX2, GridRect.cBottom, e, Color.Black)
                 End If
-                posX = CSng(posX + LWidth * tmpFacteur)
+                posX = CSng(posX + (LWidth + LargeurPitch) * tmpFacteur)
             Next
 
             ' horizontal lines
@@ -837,7 +839,7 @@ Public Class LabelPrinter
                     posY2 = posY + HauteurPitch * tmpFacteur
                     pLine(GridRect.cLeft, posY2, GridRect.cRight, posY2, e, Color.Black)
                 End If
-                posY = CSng(posY + LHeight * tmpFacteur)
+                posY = CSng(posY + (LHeight + HauteurPitch) * tmpFacteur)
             Next
         Catch ex As Exception
             MsgBox("An error occurred while printing Grid.")
@@ -2041,20 +2043,19 @@ Public Class LabelPrinter
                                     ' transfer records from arrays to page structure
                                     sTemp = CType(LabelArrays(iLine)(countLignesxtiquette), String) ' text
                                 Case enumDataMode.DataTable_Mode
-                                    ' Column iLine of the row becomes line iLine of the label. The
-                                    ' cell is converted to String on assignment, so a DBNull cell
-                                    ' throws here and stops mapDocument.
-                                    sTemp = cObjDataTable.Rows(countLignesxtiquette).Item(iLine)
+                                    ' Column iLine of the row becomes line iLine of the label. An
+                                    ' empty (DBNull) cell becomes an empty line.
+                                    sTemp = cObjDataTable.Rows(countLignesxtiquette).Item(iLine) & ""
                             End Select
 
                             'get vertical position
                             Select Case iL
-                                ' Row offset example: top margin 0.5, row 2, LHeight 1 and no
-                                ' adjustment give 2.5 inches, stored as 250.
+                                ' Row offset example: top margin 0.5, row 2, LHeight 1, no gap and
+                                ' no adjustment give 2.5 inches, stored as 250.
                                 Case 0
                                     sPageY2 = MargeHaut + m_AdjustStringPositionTop
                                 Case Is > 0
-                                    sPageY2 = CType(MargeHaut + (iL * LHeight) + m_AdjustStringPositionTop, Single)
+                                    sPageY2 = CType(MargeHaut + (iL * (LHeight + pitchHeight)) + m_AdjustStringPositionTop, Single)
                             End Select
 
                             'get horizontal position
@@ -2063,10 +2064,10 @@ Public Class LabelPrinter
                                     posCol = MargeGauche + m_AdjustStringPositionLeft
                                 Case Is > 0
                                     ' Column offset example: side margin 0.19, gap 0.12, column 2
-                                    ' and LWidth 2.63 give 0.19 + 0.12 + 5.26 = 5.57 inches,
-                                    ' stored as 557. The gap is added once for any column after
-                                    ' the first.
-                                    posCol = CType(MargeGauche + pitchWidth + m_AdjustStringPositionLeft + (iC * LWidth), Single)
+                                    ' and LWidth 2.63 give 0.19 + 0.24 + 5.26 = 5.69 inches,
+                                    ' stored as 569. One gap is added for each column before
+                                    ' this one.
+                                    posCol = CType(MargeGauche + (iC * pitchWidth) + m_AdjustStringPositionLeft + (iC * LWidth), Single)
                             End Select
                             If iLine > 0 Then
                                 For ItemIndex = 0 To iLine - 1

@@ -20,6 +20,7 @@ Public Class DataTableTests
         For row As Integer = 0 To 30
             table.Rows.Add("Row" & row)
         Next
+        table.Rows(2)("Name") = DBNull.Value
         Dim printer As New LabelPrinter()
         printer.LabelCode = LabelPrinter.enumLabelCodes.c5160
         printer.UseData(table)
@@ -27,6 +28,7 @@ Public Class DataTableTests
         Assert.Equal(2, printer.TotalPages)
         Assert.Equal("Row0", printer.cPage(1).Etiqu(0, 0).LStr(0))
         Assert.Equal("Row1", printer.cPage(1).Etiqu(1, 0).LStr(0))
+        Assert.Equal("", printer.cPage(1).Etiqu(2, 0).LStr(0))
         Assert.Equal("Row10", printer.cPage(1).Etiqu(0, 1).LStr(0))
         Assert.Equal("Row30", printer.cPage(2).Etiqu(0, 0).LStr(0))
         Assert.Equal("", printer.cPage(2).Etiqu(1, 0).LStr(0))

@@ -9,11 +9,21 @@ Public Class LayoutTests
         Assert.Equal("Name30", printer.cPage(1).Etiqu(9, 2).LStr(0))
     End Sub
 
+    <Fact>
+    Public Sub LabelsStepByThePitchWithEveryGapBeforeThem()
+        Dim printer As LabelPrinter = ArrayPrinter(30)
+        printer.mapDocument()
+        Assert.Equal(0.19 + 2 * 2.75, printer.cPage(1).Etiqu(0, 2).LStrPosLeft(0) / 100, 4)
+        printer.LabelCode = LabelPrinter.enumLabelCodes.c5066
+        printer.mapDocument()
+        Assert.Equal(0.66 + 2 * 0.67, printer.cPage(1).Etiqu(2, 0).LStrPosTop(0) / 100, 4)
+    End Sub
+
     <Theory>
     <InlineData("table", "There is no records in your DataTable.")>
     <InlineData("array", "There is no records in your arrays.")>
     <InlineData("code", "You did not specify a label code !")>
-    Public Sub MapDocumentStopsWithItsMessage(fault As String, message As String)
+    Public Sub PrintingStopsAtMapDocumentsMessage(fault As String, message As String)
         Dim printer As LabelPrinter = ArrayPrinter(If(fault = "array", 0, 5))
         If fault = "table" Then
             Dim table As New DataTable()
@@ -21,9 +31,10 @@ Public Class LayoutTests
             printer.UseData(table)
         End If
         If fault = "code" Then printer.LabelCode = CType(-1, LabelPrinter.enumLabelCodes)
+        printer.ShowPrintDialog = True
         Using answers As New ModalAnswers()
-            printer.mapDocument()
-            Assert.Equal({message}, answers.Seen)
+            printer.PrintLabels(False)
+            Assert.Equal({"frmPubNET", message}, answers.Seen)
         End Using
         Assert.Null(printer.cPage)
     End Sub

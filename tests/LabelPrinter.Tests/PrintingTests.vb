@@ -5,9 +5,9 @@ Public Class PrintingTests
     <Fact>
     Public Sub ThePrintDialogButtonPrintsTheChosenPagesOfTheSheets()
         Dim before As String() = PdfFiles()
-        Using window As prjClient.frmClient = OpenSample(), answers As New ModalAnswers(ModalAnswers.Accept, ModalAnswers.ChoosePages(2, 3), ModalAnswers.Cancel)
+        Using window As prjClient.frmClient = OpenSample(), answers As New ModalAnswers(ModalAnswers.Accept, ModalAnswers.ChoosePages(2, 3))
             window.Button4.PerformClick()
-            Assert.Equal({"frmPubNET", "DialogForm", "DialogForm"}, answers.Seen)
+            Assert.Equal({"frmPubNET", "DialogForm"}, answers.Seen)
         End Using
         Dim pages As String() = PrintedPages(before)
         Assert.Equal(2, pages.Length)
@@ -56,9 +56,8 @@ Public Class PrintingTests
     <InlineData(True, True, True, False, 1, False)>
     <InlineData(True, True, True, True, 1, True)>
     <InlineData(True, True, False, True, 1, False)>
-    <InlineData(False, True, False, True, 1, False)>
+    <InlineData(False, True, False, True, 1, True)>
     <InlineData(False, True, False, True, 2, True)>
-    <InlineData(False, True, True, True, 1, True)>
     Public Sub TheGridIsDrawnWherePrintGridAndShowPreviewGridAsk(showPrintDialog As Boolean, toPrinter As Boolean, showPreviewGrid As Boolean, printGrid As Boolean, pages As Integer, drawn As Boolean)
         Dim printer As LabelPrinter = ArrayPrinter(70)
         printer.ShowPrintDialog = showPrintDialog
