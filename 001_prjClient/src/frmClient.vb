@@ -47,12 +47,12 @@ Public Class frmClient
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' The table is loaded before the arrays. If the database file cannot be read, the
-        ' exception leaves this handler before the arrays are filled.
+        ' The arrays are filled before the table is loaded, so the array buttons still work when
+        ' the database file cannot be read.
+        clientLoadArrays()
+
         dTable = CreateDataTable()
         Me.DataGrid1.DataSource = dTable
-
-        clientLoadArrays()
 
     End Sub
 
@@ -324,8 +324,11 @@ Public Class frmClient
 
 
         'Fills the DataSet variable, to then return one datatable 
-        dAdapter.Fill(dSet, "AddressTable")
-        Me.Cursor = System.Windows.Forms.Cursors.Default
+        Try
+            dAdapter.Fill(dSet, "AddressTable")
+        Finally
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+        End Try
         Return dSet.Tables("AddressTable")
 
     End Function
