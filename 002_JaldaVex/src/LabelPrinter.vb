@@ -465,11 +465,6 @@ Public Class LabelPrinter
         ' mapDocument has already said why when it stopped before building any page.
         If cPage Is Nothing Then Return
 
-        ' The preview form is created on every call and handed this instance; printing straight to
-        ' the printer disposes it unshown.
-        Dim extendedPreview As New ExtendedPrintPreviewDialog
-        extendedPreview.utiliseUC(Me)
-
         If WithPreview = True Then
             printMode = ePrintMode.modePreview
         End If
@@ -485,7 +480,9 @@ Public Class LabelPrinter
                 ButtonCloseText = "CLOSE"
             End If
             Dim iPages As Short = 0
-            'Our preview dialog form
+            'Our preview dialog form, created only to preview and handed this instance
+            Dim extendedPreview As New ExtendedPrintPreviewDialog
+            extendedPreview.utiliseUC(Me)
             With extendedPreview
                 'setting up the preview dialog
                 'to show our document.  All the 
@@ -506,7 +503,6 @@ Public Class LabelPrinter
         End If
 
         If WithPreview = False Then
-            extendedPreview.Dispose()
 
             If ShowPrintDialog = True Then
                 ' dialog box is shown and user clicked OK, so print it out
