@@ -461,6 +461,8 @@ Public Class LabelPrinter
                 ' do nothing but print
         End Select
         '##########################################
+        ' Pages from an earlier call are dropped first, so a call with no record prints none of them.
+        cPage = Nothing
         mapDocument()
         ' mapDocument has already said why when it stopped before building any page.
         If cPage Is Nothing Then Return

@@ -21,10 +21,12 @@ Public Class LayoutTests
 
     <Theory>
     <InlineData("table", "There is no records in your DataTable.")>
+    <InlineData("table", "There is no records in your DataTable.", True)>
     <InlineData("array", "There is no records in your arrays.")>
     <InlineData("code", "You did not specify a label code !")>
-    Public Sub PrintingStopsAtMapDocumentsMessage(fault As String, message As String)
+    Public Sub PrintingStopsAtMapDocumentsMessage(fault As String, message As String, Optional mappedBefore As Boolean = False)
         Dim printer As LabelPrinter = ArrayPrinter(If(fault = "array", 0, 5))
+        If mappedBefore Then printer.mapDocument()
         If fault = "table" Then
             Dim table As New DataTable()
             table.Columns.Add("Name")
