@@ -24,16 +24,16 @@ Partial Class frmClient
     Friend WithEvents btnDataTable As System.Windows.Forms.Button
     Friend WithEvents btnArrays As System.Windows.Forms.Button
     Friend WithEvents DataGrid1 As System.Windows.Forms.DataGrid
-    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents btnPrintWithoutDialog As System.Windows.Forms.Button
     Friend WithEvents btnHelp As System.Windows.Forms.Button
-    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents btnPrintWithDialog As System.Windows.Forms.Button
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmClient))
         Me.btnArrays = New System.Windows.Forms.Button()
         Me.btnDataTable = New System.Windows.Forms.Button()
         Me.btnCustomLabel = New System.Windows.Forms.Button()
-        Me.Button4 = New System.Windows.Forms.Button()
-        Me.Button5 = New System.Windows.Forms.Button()
+        Me.btnPrintWithDialog = New System.Windows.Forms.Button()
+        Me.btnPrintWithoutDialog = New System.Windows.Forms.Button()
         Me.DataGrid1 = New System.Windows.Forms.DataGrid()
         Me.btnHelp = New System.Windows.Forms.Button()
         CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -69,25 +69,25 @@ Partial Class frmClient
         Me.btnCustomLabel.TabIndex = 6
         Me.btnCustomLabel.Text = "Custom Label with Arrays Data"
         '
-        'Button4
+        'btnPrintWithDialog
         '
-        Me.Button4.BackColor = System.Drawing.Color.MistyRose
-        Me.Button4.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button4.Location = New System.Drawing.Point(335, 385)
-        Me.Button4.Name = "Button4"
-        Me.Button4.Size = New System.Drawing.Size(285, 23)
-        Me.Button4.TabIndex = 7
-        Me.Button4.Text = "No Preview - With Print Dialog"
+        Me.btnPrintWithDialog.BackColor = System.Drawing.Color.MistyRose
+        Me.btnPrintWithDialog.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnPrintWithDialog.Location = New System.Drawing.Point(335, 385)
+        Me.btnPrintWithDialog.Name = "btnPrintWithDialog"
+        Me.btnPrintWithDialog.Size = New System.Drawing.Size(285, 23)
+        Me.btnPrintWithDialog.TabIndex = 7
+        Me.btnPrintWithDialog.Text = "No Preview - With Print Dialog"
         '
-        'Button5
+        'btnPrintWithoutDialog
         '
-        Me.Button5.BackColor = System.Drawing.Color.PowderBlue
-        Me.Button5.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button5.Location = New System.Drawing.Point(335, 420)
-        Me.Button5.Name = "Button5"
-        Me.Button5.Size = New System.Drawing.Size(285, 23)
-        Me.Button5.TabIndex = 8
-        Me.Button5.Text = "No Preview - No Print Dialog"
+        Me.btnPrintWithoutDialog.BackColor = System.Drawing.Color.PowderBlue
+        Me.btnPrintWithoutDialog.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnPrintWithoutDialog.Location = New System.Drawing.Point(335, 420)
+        Me.btnPrintWithoutDialog.Name = "btnPrintWithoutDialog"
+        Me.btnPrintWithoutDialog.Size = New System.Drawing.Size(285, 23)
+        Me.btnPrintWithoutDialog.TabIndex = 8
+        Me.btnPrintWithoutDialog.Text = "No Preview - No Print Dialog"
         '
         'DataGrid1
         '
@@ -122,8 +122,8 @@ Partial Class frmClient
         Me.Controls.Add(Me.btnHelp)
         Me.Controls.Add(Me.btnDataTable)
         Me.Controls.Add(Me.DataGrid1)
-        Me.Controls.Add(Me.Button5)
-        Me.Controls.Add(Me.Button4)
+        Me.Controls.Add(Me.btnPrintWithoutDialog)
+        Me.Controls.Add(Me.btnPrintWithDialog)
         Me.Controls.Add(Me.btnCustomLabel)
         Me.Controls.Add(Me.btnArrays)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)

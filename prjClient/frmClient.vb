@@ -45,7 +45,7 @@ Public Class frmClient
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmClient_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The arrays are filled before the table is loaded, so the array buttons still work when
         ' the database file cannot be read.
@@ -195,7 +195,7 @@ Public Class frmClient
 
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+    Private Sub btnPrintWithDialog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintWithDialog.Click
         With New JaldaVex.LabelPrinter
 
             'Here you can adjust the position of the printing elements, if you need to.
@@ -228,7 +228,7 @@ Public Class frmClient
         End With
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+    Private Sub btnPrintWithoutDialog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintWithoutDialog.Click
         With New JaldaVex.LabelPrinter
 
             'Here you can adjust the position of the printing elements, if you need to.
@@ -245,8 +245,8 @@ Public Class frmClient
             'show the grid...
             .PrintGrid = True
 
-            ' This is the same setup as Button4_Click except for the Dymo label code and the
-            ' missing print dialog.
+            ' This is the same setup as btnPrintWithDialog_Click except for the Dymo label code and
+            ' the missing print dialog.
             .LabelCode = LabelPrinter.enumLabelCodes.cDymo_Address_Label
 
             '.UseData provides the data that the class will use...

@@ -6,7 +6,7 @@ Public Class PrintingTests
     Public Sub ThePrintDialogButtonPrintsTheChosenPagesOfTheSheets()
         Dim before As String() = PdfFiles()
         Using window As prjClient.frmClient = OpenSample(), answers As New ModalAnswers(ModalAnswers.Accept, ModalAnswers.ChoosePages(2, 3))
-            window.Button4.PerformClick()
+            window.btnPrintWithDialog.PerformClick()
             Assert.Equal({"frmPubNET", "DialogForm"}, answers.Seen)
         End Using
         Dim pages As String() = PrintedPages(before)
@@ -21,7 +21,7 @@ Public Class PrintingTests
     Public Sub TheNoDialogButtonPrintsOneDymoLabelPerPage()
         Dim before As String() = PdfFiles()
         Using window As prjClient.frmClient = OpenSample(), answers As New ModalAnswers()
-            window.Button5.PerformClick()
+            window.btnPrintWithoutDialog.PerformClick()
             Assert.Equal({"frmPubNET"}, answers.Seen)
         End Using
         Dim pages As String() = PrintedPages(before)
