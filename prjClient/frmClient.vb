@@ -63,7 +63,7 @@ Public Class frmClient
         With New JaldaVex.LabelPrinter
             .UseData(dTable)
             ' StartupPath has no trailing separator, so one is added here.
-            .PreviewIconPath = Application.StartupPath.ToString & "\scml3.ico"
+            .PreviewIconPath = Application.StartupPath & "\scml3.ico"
             .PreviewText = "Your caption text"
             .ZoomStartUp = LabelPrinter.clsEnumZoom._100percent
             .ShowPrintDialog = True
@@ -91,7 +91,7 @@ Public Class frmClient
         With New JaldaVex.LabelPrinter
             .PreviewBackColor = Color.DarkCyan
             .PageCounterBackColor = Color.LightGreen
-            .PreviewIconPath = Application.StartupPath.ToString & "\scml3.ico"
+            .PreviewIconPath = Application.StartupPath & "\scml3.ico"
             .PreviewText = "   This is your preview text"
             .ShowPreviewGrid = True
 
@@ -138,7 +138,7 @@ Public Class frmClient
         With New JaldaVex.LabelPrinter
             .PreviewBackColor = Color.DarkCyan
             .PageCounterBackColor = Color.LightGreen
-            .PreviewIconPath = Application.StartupPath.ToString & "\scml3.ico"
+            .PreviewIconPath = Application.StartupPath & "\scml3.ico"
             .PreviewText = "   This is your preview text"
             .ShowPreviewGrid = True
 
@@ -311,13 +311,11 @@ Public Class frmClient
 
         ' The Jet 4.0 OLE DB provider is only available to 32-bit processes.
         strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;"
-        strConnection = strConnection & "Provider=Microsoft.Jet.OLEDB.4.0;"
         strConnection = strConnection & "Data Source=" & SCMLtestDB & ";"
         strConnection = strConnection & "User ID=Admin;"
         strConnection = strConnection & "Password=;"
 
         'Creates the SQL string and opens the connection.
-        Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         strSQL = "SELECT [Contact Name],[Address],[City],[Postal Code],[Country] FROM AddressTable"
         dSet = New DataSet
         dAdapter = New OleDb.OleDbDataAdapter(strSQL, strConnection)
