@@ -33,9 +33,6 @@ Public Class LabelPrinter
     Private Const PHYSICALOFFSETX As Integer = 112
     Private Const PHYSICALOFFSETY As Integer = 113
     Private Const HORZRES As Integer = 8
-    ''' <summary>
-    ''' VERTRES is also used in verifCodeEtiqu as a row count of 10.
-    ''' </summary>
     Private Const VERTRES As Integer = 10
     Private Const HORZSIZE As Integer = 4
     Private Const VERTSIZE As Integer = 6
@@ -1106,11 +1103,11 @@ Public Class LabelPrinter
                 mReturn = True
             Case enumLabelCodes.c5160
                 ' Avery 5160 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, OS/2, 1 inch x 2-5/8 inches, 3000 Labels, 3 Across
-                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c5161
                 ' Avery 5161 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, OS/2, Macintosh, 1 inch x 4 inches, 2000 Labels, 2 Across
-                TopMargin = 0.5 : SideMargin = 0.16 : VertPitch = 1 : HorPitch = 4.19 : LHeight = 1 : LWidth = 4 : NumberAcross = 2 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.16 : VertPitch = 1 : HorPitch = 4.19 : LHeight = 1 : LWidth = 4 : NumberAcross = 2 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c5162
                 ' Avery 5162 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, OS/2 2000 Labels, 1-1/3 inches tall X 4 inches wide
@@ -1154,11 +1151,11 @@ Public Class LabelPrinter
                 mReturn = True
             Case enumLabelCodes.c5260
                 ' Avery 5260 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, OS/2, 1 inch x 2-5/8 inches, 3000 Labels, 3 Across
-                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c5261
                 ' Avery 5261 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, OS/2, 1 inch x 4 inches, 2000 Labels, 2 Across
-                TopMargin = 0.5 : SideMargin = 0.16 : VertPitch = 1 : HorPitch = 4.19 : LHeight = 1 : LWidth = 4 : NumberAcross = 2 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.16 : VertPitch = 1 : HorPitch = 4.19 : LHeight = 1 : LWidth = 4 : NumberAcross = 2 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c5262
                 ' Avery 5262 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, OS/2, 1-1/3 inches x 4 inches, 1400 Labels, 2 Across
@@ -1254,11 +1251,11 @@ Public Class LabelPrinter
                 mReturn = True
             Case enumLabelCodes.c5660
                 ' Avery 5660 Kodak Address Labels, 1 inch x 2-13/16 inches, 3000 Labels, 3 Across
-                TopMargin = 0.5 : SideMargin = 0 : VertPitch = 1 : HorPitch = 2.83 : LHeight = 1 : LWidth = 2.83 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0 : VertPitch = 1 : HorPitch = 2.83 : LHeight = 1 : LWidth = 2.83 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c5661
                 ' Avery 5661 Kodak Address Labels, 1 inch x 4-1/4 inches, 2000 Labels, 2 Across
-                TopMargin = 0.5 : SideMargin = 0 : VertPitch = 1 : HorPitch = 4.25 : LHeight = 1 : LWidth = 4.25 : NumberAcross = 2 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0 : VertPitch = 1 : HorPitch = 4.25 : LHeight = 1 : LWidth = 4.25 : NumberAcross = 2 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c5662
                 ' Avery 5662 Kodak Address Labels, 1-1/3 inches x 4-1/4 inches, 1400 Labels, 2 Across
@@ -1326,7 +1323,7 @@ Public Class LabelPrinter
                 mReturn = True
             Case enumLabelCodes.c5845_address
                 ' Avery 5845 Commercial Labels, 2-7/8 x 1 inch, 3000/Bx. 	
-                TopMargin = 0.5 : SideMargin = 0 : VertPitch = 1 : HorPitch = 2.83 : LHeight = 1 : LWidth = 2.83 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0 : VertPitch = 1 : HorPitch = 2.83 : LHeight = 1 : LWidth = 2.83 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c5845_note_card
                 ' Avery 5845 Presentation "Note Cards" - Use with InkJet Printers
@@ -1380,7 +1377,7 @@ Public Class LabelPrinter
                 mReturn = True
             Case enumLabelCodes.c5920
                 ' Avery 5920 Small File Folder Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, 3 Across
-                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c5922
                 ' Avery 5922 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, OS/2, 1-1/3 inches x 4 inches, 1400 Labels, 2 Across
@@ -1396,7 +1393,7 @@ Public Class LabelPrinter
                 mReturn = True
             Case enumLabelCodes.c5930
                 'Avery 5930 Shipping Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, OS/2 1 inch x 2-13/16 inches, 3000 Labels, 3 Across
-                TopMargin = 0.5 : SideMargin = 0.0 : VertPitch = 1 : HorPitch = 2.83 : LHeight = 1 : LWidth = 2.83 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.0 : VertPitch = 1 : HorPitch = 2.83 : LHeight = 1 : LWidth = 2.83 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c5932
                 ' Avery 5932 Shipping Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, 4 1/4 x 1 1/3 Labels, 1400 Labels, 2 Across
@@ -1404,11 +1401,11 @@ Public Class LabelPrinter
                 mReturn = True
             Case enumLabelCodes.c5960
                 ' Avery 5960 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, OS/2, 1 inch x 2-5/8 inches, 3000 Labels, 3 Across
-                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c5961
                 ' Avery 5961 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, OS/2, 1 inch x 4 inches, 2000 Labels, 2 Across
-                TopMargin = 0.5 : SideMargin = 0.16 : VertPitch = 1 : HorPitch = 4.19 : LHeight = 1 : LWidth = 4 : NumberAcross = 2 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.16 : VertPitch = 1 : HorPitch = 4.19 : LHeight = 1 : LWidth = 4 : NumberAcross = 2 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c5962
                 'Avery 5962 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, OS/2, 1-1/3 inches x 4 inches, 1400 Labels, 2 Across
@@ -1424,26 +1421,26 @@ Public Class LabelPrinter
                 mReturn = True
             Case enumLabelCodes.c5970
                 ' Avery 5970 Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS, 3000 Labels, 3 Across
-                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c5971
-                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c5972
                 ' Avery 5972 Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, OS/2, 3000 Labels, 3 Across
-                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c5979
                 ' Avery 5979 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, OS/2, 300 Labels
-                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c5980
                 ' Avery 5980 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, OS/2, 1500 Labels, 3 Across
-                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c6460
                 ' Avery 6460 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, OS/2, 1 x 2-5/8, 1500 Labels
-                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
             Case enumLabelCodes.c6464
                 ' Avery 6464 Shipping Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, 3-1/3 inches x 4 inches, 600 Labels, 2 Across
@@ -1461,12 +1458,12 @@ Public Class LabelPrinter
                 mReturn = True
             Case enumLabelCodes.c8160
                 'Avery 8160 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, OS/2, 1 inch x 2-5/8 inches, 3000 Labels, 3 Across
-                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
 
             Case enumLabelCodes.c8161
                 'Avery 8161 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, OS/2 Macintosh,1 inch x 4 inches, 2000 Labels, 2 Across
-                TopMargin = 0.5 : SideMargin = 0.16 : VertPitch = 1 : HorPitch = 4.19 : LHeight = 1 : LWidth = 4 : NumberAcross = 2 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.16 : VertPitch = 1 : HorPitch = 4.19 : LHeight = 1 : LWidth = 4 : NumberAcross = 2 : NumberDown = 10
                 mReturn = True
 
             Case enumLabelCodes.c8162
@@ -1531,7 +1528,7 @@ Public Class LabelPrinter
 
             Case enumLabelCodes.c8460
                 'Avery 8460 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, OS/2 1 inch x 2-5/8 inches, 3000 Labels, 3 Across
-                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
 
             Case enumLabelCodes.c8462
@@ -1546,7 +1543,7 @@ Public Class LabelPrinter
 
             Case enumLabelCodes.c8660
                 'Avery 8660 Appropriate Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, OS/2 1 inch x 2-5/8 inches, 3000 Labels, 3 Across
-                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
 
             Case enumLabelCodes.c8662
@@ -1566,7 +1563,7 @@ Public Class LabelPrinter
 
             Case enumLabelCodes.c8920
                 ' Avery 8920 Address Labels, Compatible with Windows, 3 Across
-                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
 
             Case enumLabelCodes.c8922
@@ -1586,7 +1583,7 @@ Public Class LabelPrinter
 
             Case enumLabelCodes.c8930
                 ' Avery 8930 Address Labels Compatible with Word for Windows, WordPerfect, ClarisWorks, Lotus WordPro, DOS Programs, OS/2 3000 Labels, 3 Across
-                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = VERTRES
+                TopMargin = 0.5 : SideMargin = 0.19 : VertPitch = 1 : HorPitch = 2.75 : LHeight = 1 : LWidth = 2.63 : NumberAcross = 3 : NumberDown = 10
                 mReturn = True
 
             Case enumLabelCodes.c8932
@@ -1631,7 +1628,7 @@ Public Class LabelPrinter
 
             Case enumLabelCodes.cHidden_Tab_10
                 ' Code 10: Hidden Tab, 1750 Labels
-                TopMargin = 0.63 : SideMargin = 5.13 : VertPitch = 1 : HorPitch = 0 : LHeight = 1 : LWidth = 3 : NumberAcross = 1 : NumberDown = VERTRES
+                TopMargin = 0.63 : SideMargin = 5.13 : VertPitch = 1 : HorPitch = 0 : LHeight = 1 : LWidth = 3 : NumberAcross = 1 : NumberDown = 10
                 mReturn = True
 
             Case enumLabelCodes.cIndex_Maker_3
@@ -1662,7 +1659,7 @@ Public Class LabelPrinter
                 mReturn = True
 
             Case enumLabelCodes.cReady_Index_10
-                TopMargin = 0.63 : SideMargin = 5.13 : VertPitch = 1 : HorPitch = 0 : LHeight = 0.88 : LWidth = 3 : NumberAcross = 1 : NumberDown = VERTRES
+                TopMargin = 0.63 : SideMargin = 5.13 : VertPitch = 1 : HorPitch = 0 : LHeight = 0.88 : LWidth = 3 : NumberAcross = 1 : NumberDown = 10
                 mReturn = True
 
             Case enumLabelCodes.cReady_Index_12
@@ -1720,11 +1717,11 @@ Public Class LabelPrinter
                 mReturn = True
 
             Case enumLabelCodes.cWorkSaver_Inserts_1_3_Cut
-                TopMargin = 1 : SideMargin = 0.75 : VertPitch = 0.5 : HorPitch = 3.5 : LHeight = 0.5 : LWidth = 3.5 : NumberAcross = 2 : NumberDown = VERTRES
+                TopMargin = 1 : SideMargin = 0.75 : VertPitch = 0.5 : HorPitch = 3.5 : LHeight = 0.5 : LWidth = 3.5 : NumberAcross = 2 : NumberDown = 10
                 mReturn = True
 
             Case enumLabelCodes.cWorkSaver_Inserts_1_5_Cut
-                TopMargin = 1 : SideMargin = 0.25 : VertPitch = 0.5 : HorPitch = 2 : LHeight = 0.5 : LWidth = 2 : NumberAcross = 2 : NumberDown = VERTRES
+                TopMargin = 1 : SideMargin = 0.25 : VertPitch = 0.5 : HorPitch = 2 : LHeight = 0.5 : LWidth = 2 : NumberAcross = 2 : NumberDown = 10
                 mReturn = True
 
             ' Dymo address label, 1-1/8 inches x 3-1/2 inches, fed one label per page
