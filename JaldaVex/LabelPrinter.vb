@@ -478,7 +478,6 @@ Public Class LabelPrinter
             If ButtonCloseText = "" Then
                 ButtonCloseText = "CLOSE"
             End If
-            Dim iPages As Short = 0
             'Our preview dialog form, created only to preview and handed this instance
             Dim extendedPreview As New ExtendedPrintPreviewDialog
             extendedPreview.utiliseUC(Me)
@@ -572,20 +571,7 @@ Public Class LabelPrinter
     ''' Print or preview render starts from page 1.
     ''' </summary>
     Private Sub melretraPrintDocument_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
-        Dim MarginBottom As Integer
         Dim sMessage As String
-        Dim MarginLeft, PrintHeight, PrintWidth, MarginRight, MarginTop As Integer
-
-        With melretraPrintDocument.DefaultPageSettings.Margins
-            MarginLeft = .Left
-            MarginRight = .Right
-            MarginTop = .Top
-            MarginBottom = .Bottom
-        End With
-        With melretraPrintDocument.DefaultPageSettings.PaperSize
-            PrintWidth = .Width - MarginLeft - MarginRight
-            PrintHeight = .Height - MarginTop - MarginBottom
-        End With
 
         ' With the dialog enabled, the preview draws the grid whenever ShowPreviewGrid is set. The
         ' printer also needs PrintGrid.
@@ -654,20 +640,9 @@ Public Class LabelPrinter
     Friend Sub DisplayPAGE(ByVal argPageNo As Integer, ByVal e As PrintPageEventArgs)
         Dim stringalign As StringAlignment
         Dim iL, iC, iLine As Integer
-        Dim adjustLeft, adjustTop As Single
         Dim tmpFont As Font
-        Dim fontSize, lineSpace, marginLeft100, marginTop100 As Single
         Dim sText As String
-        Dim posLeft As Single = 30
-        Dim posTop As Single = 30
-
-        lineSpace = LineSpacing * 100
-        lineSpace = LineSpacing * 100
-        marginLeft100 = MargeGauche * 100
-        marginTop100 = MargeHaut * 100
-        adjustLeft = AdjustStringPositionLeft * 100
-        adjustTop = AdjustStringPositionTop * 100
-        If lineSpace = 0 Then lineSpace = CSng(HauteurCaracPouces)
+        Dim posLeft, posTop As Single
 
         For iC = 0 To cPage(argPageNo).Etiqu.GetUpperBound(1) - 1
             For iL = 0 To cPage(argPageNo).Etiqu.GetUpperBound(0) - 1
@@ -684,7 +659,6 @@ Public Class LabelPrinter
                     ' AddFontForLine and mapDocument leave in inches (points / 72), so its unit
                     ' depends on which ran last.
                     HauteurCaracPouces = tmpFont.SizeInPoints * 1.3888888888888888
-                    fontSize = tmpFont.Size
                     ' LineAlignmentArray needs at least one entry per label line. mapDocument pads
                     ' it with Near, so this index never runs past the list after a successful
                     ' mapDocument.
