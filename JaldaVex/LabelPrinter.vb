@@ -1019,7 +1019,6 @@ Public Class LabelPrinter
     Friend Function verifCodeEtiqu(ByVal LabelCode As enumLabelCodes) As Boolean
         Dim mReturn As Boolean = False
         If Me.CustomMode Then
-            mReturn = True
             Return True
         End If
         Select Case m_LabelCode
@@ -1738,7 +1737,6 @@ Public Class LabelPrinter
             ByVal vertical As Boolean) As Point
         ' Create a new point for the return value, as a copy of the current point
         Dim newLocation As Point = Ctl.Location
-        Dim containerLocation As Point = Cntr.Location
         ' Calculate the new horizontal coordinate of the control
         If horizontal Then
             newLocation.X = CInt(Cntr.Width / 2 - Ctl.Width / 2)
@@ -1837,9 +1835,9 @@ Public Class LabelPrinter
     End Sub
 
     ''' <summary>
-    ''' Walks the whole enumeration to count it. The Integer result is returned boxed as Object.
+    ''' Walks the whole enumeration to count it.
     ''' </summary>
-    Friend Function CountValues(ByVal myList As IEnumerable) As Object
+    Friend Function CountValues(ByVal myList As IEnumerable) As Integer
         Dim myEnum As IEnumerator = myList.GetEnumerator
         Dim iCounter As Integer
         While myEnum.MoveNext
@@ -1856,15 +1854,12 @@ Public Class LabelPrinter
     Friend Sub mapDocument()
         Dim bISEtiquetteFound As Boolean = False
         Dim countLignesxtiquette As Integer
-        Dim RecordCount As Integer = 0
         Dim sPageY2 As Single
         Dim posCol As Single
         Dim pitchWidth As Single
         Dim pitchHeight As Single
-        Dim G As Font
         Dim countX As Integer = 0
         Dim iL, iC, iLine As Integer
-        Dim sStringOutput As String
         ' Check first if label code given is known
         bISEtiquetteFound = verifCodeEtiqu(m_LabelCode)
         If bISEtiquetteFound = False Then
@@ -1887,10 +1882,9 @@ Public Class LabelPrinter
                 ' In array mode the counter starts at 0 and is incremented before it is read, so
                 ' element 0 of each array is never printed. Records come from index 1 through the
                 ' last index, and countX is both that last index and the record count.
-                countX = CType(CountValues(LabelArrays(0)) - 1, Integer)
+                countX = CountValues(LabelArrays(0)) - 1
                 ' Each array, or each DataTable column below, is one line of text on every label.
                 nbLignesParEtiquette = LabelArrays.Count
-                RecordCount = LabelArrays.Count
                 countLignesxtiquette = 0
                 ' An array with a single element gives countX = 0 and stops here with a message,
                 ' since it holds no printable record.
@@ -1901,7 +1895,7 @@ Public Class LabelPrinter
             Case enumDataMode.DataTable_Mode
                 ' create an array for each column
                 nbLignesParEtiquette = cObjDataTable.Columns.Count
-                countX = (cObjDataTable.Rows.Count) - 1
+                countX = cObjDataTable.Rows.Count - 1
                 ' Starting at -1 makes the first increment give row 0, so DataTable rows are used
                 ' from 0 through Rows.Count - 1.
                 countLignesxtiquette = -1
@@ -1986,8 +1980,8 @@ Public Class LabelPrinter
         ' load the array
         Dim sTemp As String
         For PageIndex = 1 To NoOfPages
-            Dim NoLignes As Integer = CType(cPage(PageIndex).Etiqu.GetUpperBound(0) - 1, Integer)
-            Dim NoCols As Integer = CType(cPage(PageIndex).Etiqu.GetUpperBound(1) - 1, Integer)
+            Dim NoLignes As Integer = cPage(PageIndex).Etiqu.GetUpperBound(0) - 1
+            Dim NoCols As Integer = cPage(PageIndex).Etiqu.GetUpperBound(1) - 1
             ' Labels are filled column by column: the row loop is inside the column loop, so
             ' consecutive records run down the first column of a sheet before moving to the next
             ' column.
@@ -1997,10 +1991,9 @@ Public Class LabelPrinter
                     ' pages. Labels past the last record get blank text instead of stopping the
                     ' loop, so every page is fully dimensioned.
                     countLignesxtiquette += 1
-                    For iLine = 0 To CType(cPage(PageIndex).Etiqu(iL, iC).LStr.GetUpperBound(0) - 1, Integer)
+                    For iLine = 0 To cPage(PageIndex).Etiqu(iL, iC).LStr.GetUpperBound(0) - 1
 
                         ' track font and text
-                        G = CType(FontArray(iLine), Font)
                         ' Every label gets the same font for a given line. Fonts are chosen per
                         ' line, not per record.
                         cPage(PageIndex).Etiqu(iL, iC).LStrFont(iLine) = CType(FontArray(iLine), Font)
@@ -2058,11 +2051,6 @@ Public Class LabelPrinter
                         cPage(PageIndex).Etiqu(iL, iC).LStrPosTop(iLine) = sPageY2 * 100
 
                         cPage(PageIndex).Etiqu(iL, iC).LStrPosLeft(iLine) = posCol * 100
-
-                        sStringOutput = CStr(PageIndex) & Space(1) ' add page number
-                        sStringOutput = sStringOutput & Space(1) & "TI " & CType(iL, String) ' add label row number
-                        sStringOutput = sStringOutput & Space(1) & "TJ " & CType(iC, String) ' add label column number
-                        sStringOutput = sStringOutput & Space(1) & cPage(PageIndex).Etiqu(iL, iC).LStrPosTop(iLine) ' show final position
                     Next ' fin lignes par etiquette
                 Next  ' fin nbre de lignes etiquettes
             Next ' fin nbre de colonnes etiquettes
