@@ -1713,16 +1713,14 @@ Public Class LabelPrinter
     ''' makes the Mod throw DivideByZeroException.
     ''' </summary>
     Friend Function calcTotalPages(ByVal nbRecords As Integer) As Integer
-        ' Declared as Object, so the arithmetic below is late-bound and needs Option Strict Off.
-        Dim ObTotalPages As Object
-        ObTotalPages = NumberAcross * NumberDown
-        If nbRecords Mod ObTotalPages = 0 Then
+        Dim labelsPerPage As Integer = NumberAcross * NumberDown
+        If nbRecords Mod labelsPerPage = 0 Then
             ' The division is floating-point, but it is exact here because the remainder is 0.
-            Return CType(nbRecords / ObTotalPages, Integer)
+            Return CType(nbRecords / labelsPerPage, Integer)
         Else
             ' Int drops the fraction, and the +1 covers the partial last sheet: 31 / 30 = 1.03
             ' becomes 1 + 1 = 2.
-            Return CType(Int(nbRecords / ObTotalPages) + 1, Integer)
+            Return CType(Int(nbRecords / labelsPerPage) + 1, Integer)
         End If
     End Function
 
@@ -1853,12 +1851,12 @@ Public Class LabelPrinter
     ''' </summary>
     Friend Sub mapDocument()
         Dim bISEtiquetteFound As Boolean = False
-        Dim countLignesxtiquette As Integer
+        Dim recordIndex As Integer
         Dim sPageY2 As Single
         Dim posCol As Single
         Dim pitchWidth As Single
         Dim pitchHeight As Single
-        Dim countX As Integer = 0
+        Dim lastRecord As Integer = 0
         Dim iL, iC, iLine As Integer
         ' Check first if label code given is known
         bISEtiquetteFound = verifCodeEtiqu(m_LabelCode)
@@ -1881,33 +1879,33 @@ Public Class LabelPrinter
             Case enumDataMode.Array_Mode
                 ' In array mode the counter starts at 0 and is incremented before it is read, so
                 ' element 0 of each array is never printed. Records come from index 1 through the
-                ' last index, and countX is both that last index and the record count.
-                countX = CountValues(LabelArrays(0)) - 1
+                ' last index, and lastRecord is both that last index and the record count.
+                lastRecord = CountValues(LabelArrays(0)) - 1
                 ' Each array, or each DataTable column below, is one line of text on every label.
                 nbLignesParEtiquette = LabelArrays.Count
-                countLignesxtiquette = 0
-                ' An array with a single element gives countX = 0 and stops here with a message,
-                ' since it holds no printable record.
-                If countX = 0 Then
+                recordIndex = 0
+                ' An array with a single element gives lastRecord = 0 and stops here with a
+                ' message, since it holds no printable record.
+                If lastRecord = 0 Then
                     MsgBox("There is no records in your arrays.")
                     Return
                 End If
             Case enumDataMode.DataTable_Mode
                 ' create an array for each column
                 nbLignesParEtiquette = cObjDataTable.Columns.Count
-                countX = cObjDataTable.Rows.Count - 1
+                lastRecord = cObjDataTable.Rows.Count - 1
                 ' Starting at -1 makes the first increment give row 0, so DataTable rows are used
                 ' from 0 through Rows.Count - 1.
-                countLignesxtiquette = -1
-                If countX < 0 Then
+                recordIndex = -1
+                If lastRecord < 0 Then
                     MsgBox("There is no records in your DataTable.")
                     Return
                 End If
         End Select
-        ' countX means different things in the two modes. In array mode it is the record count. In
-        ' DataTable mode it is the last row index, one less than the record count, which is why
-        ' the page count below adds 1 only for the table.
-        TotalNumberOfRecords = countX
+        ' lastRecord is the index of the last record in both modes. Array records start at 1, so
+        ' there it is also the record count. DataTable rows start at 0, so there it is one less
+        ' than the record count, which is why the page count below adds 1 only for the table.
+        TotalNumberOfRecords = lastRecord
 
         ' fonts and points
         If IsNothing(m_LabelFont) Then
@@ -1939,8 +1937,8 @@ Public Class LabelPrinter
         Next
         ' calculate total number of pages
         If cDataMODE = enumDataMode.DataTable_Mode Then
-            ' Example: 31 rows on a 3 x 10 sheet give countX = 30, and calcTotalPages(31) returns
-            ' 2 pages.
+            ' Example: 31 rows on a 3 x 10 sheet give lastRecord = 30, and calcTotalPages(31)
+            ' returns 2 pages.
             TotalPages = calcTotalPages(TotalNumberOfRecords + 1)
         Else
             ' Example: arrays of 31 elements hold 30 records (elements 1 to 30), and
@@ -1990,7 +1988,7 @@ Public Class LabelPrinter
                     ' The counter advances once per label, not once per line, and carries across
                     ' pages. Labels past the last record get blank text instead of stopping the
                     ' loop, so every page is fully dimensioned.
-                    countLignesxtiquette += 1
+                    recordIndex += 1
                     For iLine = 0 To cPage(PageIndex).Etiqu(iL, iC).LStr.GetUpperBound(0) - 1
 
                         ' track font and text
@@ -1999,15 +1997,15 @@ Public Class LabelPrinter
                         cPage(PageIndex).Etiqu(iL, iC).LStrFont(iLine) = CType(FontArray(iLine), Font)
 
                         ' TEXT
-                        If countLignesxtiquette <= countX Then
+                        If recordIndex <= lastRecord Then
                             Select Case cDataMODE
                                 Case enumDataMode.Array_Mode
                                     ' transfer records from arrays to page structure
-                                    sTemp = CType(LabelArrays(iLine)(countLignesxtiquette), String) ' text
+                                    sTemp = CType(LabelArrays(iLine)(recordIndex), String) ' text
                                 Case enumDataMode.DataTable_Mode
                                     ' Column iLine of the row becomes line iLine of the label. An
                                     ' empty (DBNull) cell becomes an empty line.
-                                    sTemp = cObjDataTable.Rows(countLignesxtiquette).Item(iLine) & ""
+                                    sTemp = cObjDataTable.Rows(recordIndex).Item(iLine) & ""
                             End Select
 
                             'get vertical position
