@@ -261,7 +261,6 @@ Friend Class ExtendedPrintPreviewDialog
            If Me.classeTampon.PageNumberLabelOFword = "" Then Me.classeTampon.PageNumberLabelOFword = " of "
            prvCtl.BackColor = Me.classeTampon.PreviewBackColor
            numUpDown.BackColor = Me.classeTampon.PageCounterBackColor
-           Dim tmp3 As String = System.Windows.Forms.Application.StartupPath.ToString
            'Change the preview form icon to ours
            If Me.classeTampon.PreviewIconPath <> "" Then
                ' The Icon constructor reads the file at once, so a missing or unreadable path
@@ -414,7 +413,6 @@ Friend Class ExtendedPrintPreviewDialog
                Case 10
                    prePageSetup()
            End Select
-           Dim ua As Integer
        End Sub
        Private Sub SubMenuOnePage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SubMenuOnePage.Click
            uncheckOtherMenus(mMenu, 9)
@@ -453,7 +451,6 @@ Friend Class ExtendedPrintPreviewDialog
        End Sub
        Private Sub ExtendedPrintPreviewDialog_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
            btnClose.Location = classeTampon.centerCtl(Me, btnClose, True, False)
-           Dim tbHeight As Integer = toolB.Height
            ' A form width of 800 gives Left 704. Top is fixed at 18 pixels.
            numUpDown.Left = Me.Width - CInt(1.5 * numUpDown.Width)
            numUpDown.Top = 18
@@ -547,8 +544,7 @@ Friend Class ExtendedPrintPreviewDialog
            'put the initial string in a temporary variable so an extra blank can be added for margin at the end
            Dim tmpStr As String = strBTNtext & "XX"
            Dim tmpSize As SizeF
-           Dim tmpFont As Font = btnFont
-           tmpSize = locE.Graphics.MeasureString(tmpStr, tmpFont)
+           tmpSize = locE.Graphics.MeasureString(tmpStr, btnFont)
            'directly transfer the width ; but adds 3 to the height argument to be sure the button will display the whole Font
            MeasureStringBTN.Height = tmpSize.Height + 3
            MeasureStringBTN.Width = tmpSize.Width
