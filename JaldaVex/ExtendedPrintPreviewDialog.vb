@@ -174,7 +174,7 @@ Friend Class ExtendedPrintPreviewDialog
                toolB.Buttons(7).Visible = False
                toolB.Buttons(8).Visible = True
                'Add tooltips text to Toolbar buttons
-               toolB.Buttons(0).ToolTipText = "Print"
+               toolB.Buttons(indPrintButton).ToolTipText = "Print"
 
 
                '"UI for pages format"
@@ -249,7 +249,7 @@ Friend Class ExtendedPrintPreviewDialog
                toolB.Buttons(toolB.Buttons.Count - 1).ImageIndex = 8
                toolB.Buttons(toolB.Buttons.Count - 1).Visible = True
                toolB.Buttons(toolB.Buttons.Count - 1).ToolTipText = "Show printer dialog"
-               toolB.Buttons(0).Visible = False
+               toolB.Buttons(indPrintButton).Visible = False
            End If
 
            toolB.Buttons.Add("PageSetup dlg")
@@ -357,7 +357,7 @@ Friend Class ExtendedPrintPreviewDialog
            ' Cases 3 to 6 repeat the context-menu handlers below, so a change to one layout must
            ' be made in both places. Indexes with no Case do nothing.
            Select Case toolB.Buttons.IndexOf(e.Button)
-               Case 0
+               Case indPrintButton
                    ' PrintPreviewDialog's own print button does not print on this host, so the whole
                    ' document goes to the default printer from here.
                    Me.classeTampon.printMode = LabelPrinter.ePrintMode.modePrinter
