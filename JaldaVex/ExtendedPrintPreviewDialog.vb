@@ -533,8 +533,8 @@ Friend Class ExtendedPrintPreviewDialog
        ''' the time, so a title set before this call is lost. Passing Nothing makes Load throw on
        ''' its first classeTampon access.
        ''' </summary>
-       Public Sub utiliseUC(ByVal ccTl As LabelPrinter)
-           Me.classeTampon = ccTl
+       Public Sub utiliseUC(ByVal printer As LabelPrinter)
+           Me.classeTampon = printer
        End Sub
        Public Function MeasureStringBTN(ByVal strBTNtext As String, ByVal btnFont As Font, ByVal locE As System.Windows.Forms.PaintEventArgs) As SizeF
            'cette fonction permet de définir la taille d'un bouton ou tout autre control

@@ -2082,27 +2082,26 @@ Public Class LabelPrinter
     ''' inch printable width gives Right = Left + 800.
     ''' </summary>
     Friend Sub GetHardMargins(ByVal hDC As IntPtr, ByRef Left As Single, ByRef Top As Single, ByRef Right As Single, ByRef Bottom As Single)
-        Dim x, y, dpix, dpiy, ox, oy As Single
+        Dim x, y, widthInches, heightInches, ox, oy As Single
         ox = Convert.ToSingle(GetDeviceCaps(hDC, PHYSICALOFFSETX))
         oy = Convert.ToSingle(GetDeviceCaps(hDC, PHYSICALOFFSETY))
 
         x = Convert.ToSingle(GetDeviceCaps(hDC, HORZRES))
         y = Convert.ToSingle(GetDeviceCaps(hDC, VERTRES))
 
-        ' dpix and dpiy hold the printable width and height in inches, millimetres / 25.4: 203.2
-        ' mm gives 8.
-        dpix = Convert.ToSingle(GetDeviceCaps(hDC, HORZSIZE)) / 25.4F
-        dpiy = Convert.ToSingle(GetDeviceCaps(hDC, VERTSIZE)) / 25.4F
+        ' The printable width and height in inches, millimetres / 25.4: 203.2 mm gives 8.
+        widthInches = Convert.ToSingle(GetDeviceCaps(hDC, HORZSIZE)) / 25.4F
+        heightInches = Convert.ToSingle(GetDeviceCaps(hDC, VERTSIZE)) / 25.4F
 
         Dim PIXELSPERxINCH, PIXELSPERyINCH As Single
         ' Pixels across the printable area divided by its width in inches gives pixels per inch.
-        PIXELSPERxINCH = x / dpix
-        PIXELSPERyINCH = y / dpiy
+        PIXELSPERxINCH = x / widthInches
+        PIXELSPERyINCH = y / heightInches
 
         Left = ox / PIXELSPERxINCH * 100
         Top = oy / PIXELSPERyINCH * 100
-        Bottom = Top + (dpiy * 100)
-        Right = Left + (dpix * 100)
+        Bottom = Top + (heightInches * 100)
+        Right = Left + (widthInches * 100)
 
     End Sub
 
